@@ -1117,6 +1117,32 @@ Module RalroliaMod
 
     End Function
 
+    Public Sub DeleteEntry(ByVal EntryID As String)
+
+        ' Deletes the one row of Entries with this id.
+
+        cnn1.Open()
+        Dim cmdC As New OleDb.OleDbCommand("DELETE FROM Entries WHERE EntryID = ?", cnn1)
+        cmdC.Parameters.AddWithValue("@EntryID", EntryID)
+
+        Try
+            cmdC.ExecuteNonQuery()
+        Catch ex As Exception
+            g_Error.DBErrorMsg("Failure to delete entry", cmdC.CommandText, ex)
+        Finally
+            cnn1.Close()
+        End Try
+
+    End Sub
+
+    Public Function IsVatRegistered() As Boolean
+
+        ' Answers from the organisation's VATRegistered flag, as the menu saves it.
+
+        Return DBGetSingleStringFromSingleRecord("Config", "ConfigID=1", "VATRegistered") = "True"
+
+    End Function
+
     Public Function FormatPostcode(ByVal fullpostcode As String) As String
 
         ' returns postcode with district and sector but adds a space between the two
