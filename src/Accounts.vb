@@ -585,7 +585,7 @@ Public Class Accounts
 
         'this variable will contain the total of each row and column
 
-        rowSum = CDbl(DBSumField("Entries", "Gross", "EntryDate<" & FormatDateForSQL(m_startdate.ToString)))
+        If Not m_showall Then rowSum = CDbl(DBSumField("Entries", "Gross", "EntryDate<" & FormatDateForSQL(m_startdate.ToString)))
 
 
         Dim RowCount As Integer = 0

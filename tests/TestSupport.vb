@@ -102,6 +102,19 @@ Friend Module TestSupport
         End Using
     End Function
 
+    ''' <summary>Adds an income or expense type and returns its id.</summary>
+    Friend Function AddType(isCredit As Boolean, name As String, sortNo As Integer) As Integer
+        Dim table = If(isCredit, "CreditCols", "DebitCols")
+        Sql("INSERT INTO " & table & " VALUES (NULL, ?, ?)", name, sortNo)
+        Return CInt(Sql("SELECT MAX(rowid) FROM " & table))
+    End Function
+
+    ''' <summary>Adds an entry as the program stores one: an expense's amounts are negative.</summary>
+    Friend Sub AddEntry(day As Date, description As String, gross As Decimal, Optional creditColID As Integer = 0, Optional debitColID As Integer = 0)
+        Sql("INSERT INTO Entries (EntryDate, Description, Net, VAT, Gross, CreditColID, DebitColID, ZeroRated) VALUES (?, ?, ?, 0, ?, ?, ?, 0)",
+            day, description, gross, gross, creditColID, debitColID)
+    End Sub
+
     ''' <summary>Starts the main window as the program does and waits for its first view.</summary>
     Friend Function StartAccounts() As Accounts
         Dim main As New Accounts
@@ -158,6 +171,12 @@ Friend Module TestSupport
         Return Nothing
     End Function
 
+    ''' <summary>Clicks a link label's link, raising LinkClicked as a click of the mouse does.</summary>
+    Friend Sub ClickLink(link As LinkLabel)
+        Dim raise = GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        raise.Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
+    End Sub
+
     ''' <summary>Types a file name into an open or save dialog and confirms it.</summary>
     Friend Function ChooseFile(file As String) As Action(Of Form)
         Return Sub(dialog)
@@ -166,8 +185,8 @@ Friend Module TestSupport
                End Sub
     End Function
 
-    ''' <summary>The cells of a list view, row by row.</summary>
+    ''' <summary>The cells a list view shows, row by row.</summary>
     Friend Function Cells(list As ListView) As List(Of String())
-        Return list.Items.Cast(Of ListViewItem).Select(Function(row) row.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(cell) cell.Text).ToArray()).ToList()
+        Return list.Items.Cast(Of ListViewItem).Select(Function(row) row.SubItems.Cast(Of ListViewItem.ListViewSubItem).Take(list.Columns.Count).Select(Function(cell) cell.Text).ToArray()).ToList()
     End Function
 End Module
