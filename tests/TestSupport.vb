@@ -12,6 +12,9 @@ Friend Module TestSupport
     Private ReadOnly Jobs As New BlockingCollection(Of Action)
     Private ReadOnly UiThread As Thread = StartUiThread()
 
+    ''' <summary>What a step of Answer threw: the test fails with it.</summary>
+    Private StepFailure As ExceptionDispatchInfo
+
     ''' <summary>Captions of the modal windows answered since the last FreshDatabase.</summary>
     Friend ReadOnly Answered As New List(Of String)
 
@@ -37,6 +40,7 @@ Friend Module TestSupport
     ''' <summary>Runs a test's body on the windows' thread and rethrows what it threw.</summary>
     Friend Sub OnUi(body As Action)
         Dim failure As ExceptionDispatchInfo = Nothing
+        StepFailure = Nothing
         Using done As New ManualResetEventSlim
             Jobs.Add(Sub()
                          Try
@@ -52,13 +56,16 @@ Friend Module TestSupport
                      End Sub)
             If Not done.Wait(TimeSpan.FromSeconds(60)) Then
                 ' Closes what is left open, so that the next tests find the thread free.
+                Dim waiting = String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.Text))
                 For Each open In Application.OpenForms.Cast(Of Form).ToList()
                     open.BeginInvoke(New Action(AddressOf open.Close))
                 Next
                 done.Wait(TimeSpan.FromSeconds(10))
-                Throw New TimeoutException("A window was left waiting for an answer")
+                If StepFailure IsNot Nothing Then StepFailure.Throw()
+                Throw New TimeoutException("Left waiting: " & waiting & "; answered: " & String.Join(", ", Answered))
             End If
         End Using
+        If StepFailure IsNot Nothing Then StepFailure.Throw()
         If failure IsNot Nothing Then failure.Throw()
     End Sub
 
@@ -133,8 +140,9 @@ Friend Module TestSupport
     End Sub
 
     ''' <summary>
-    ''' Answers the next modal windows in turn: each step acts on one window once it has stayed
-    ''' open for a tick of the timer (a window that closes itself as it loads is not seen).
+    ''' Answers the next modal windows in turn: each step acts on the top one once it has stayed
+    ''' open for a tick of the timer (a window that closes itself as it loads is not seen); a
+    ''' window still open after its step is answered again by the next.
     ''' </summary>
     Friend Sub Answer(ParamArray steps() As Action(Of Form))
         Dim pending As New Queue(Of Action(Of Form))(steps)
@@ -152,7 +160,17 @@ Friend Module TestSupport
                                    Answered.Add(dialog.Text)
                                    Dim answerStep = pending.Dequeue()
                                    If pending.Count = 0 Then timer.Dispose()
-                                   dialog.BeginInvoke(answerStep, dialog)
+                                   dialog.BeginInvoke(New Action(Sub()
+                                                                     Try
+                                                                         answerStep(dialog)
+                                                                     Catch ex As Exception
+                                                                         If StepFailure Is Nothing Then StepFailure = ExceptionDispatchInfo.Capture(ex)
+                                                                         dialog.Close()
+                                                                     Finally
+                                                                         handled.Remove(dialog)
+                                                                         candidate = Nothing
+                                                                     End Try
+                                                                 End Sub))
                                End Sub
         timer.Start()
     End Sub
@@ -170,6 +188,18 @@ Friend Module TestSupport
         Next
         Return Nothing
     End Function
+
+    ''' <summary>Types into a box as a user does: into it, then on to the next, so that it validates.</summary>
+    Friend Sub TypeInto(box As Control, text As String, nextBox As Control)
+        box.Focus()
+        box.Text = text
+        nextBox.Focus()
+    End Sub
+
+    ''' <summary>Double-clicks a control, raising DoubleClick as the mouse does.</summary>
+    Friend Sub DoubleClick(target As Control)
+        target.GetType().GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {EventArgs.Empty})
+    End Sub
 
     ''' <summary>Clicks a link label's link, raising LinkClicked as a click of the mouse does.</summary>
     Friend Sub ClickLink(link As LinkLabel)
