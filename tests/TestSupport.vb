@@ -18,6 +18,9 @@ Friend Module TestSupport
     ''' <summary>Captions of the modal windows answered since the last FreshDatabase.</summary>
     Friend ReadOnly Answered As New List(Of String)
 
+    ''' <summary>The texts of the message boxes answered since the last FreshDatabase.</summary>
+    Friend ReadOnly Messages As New List(Of String)
+
     ''' <summary>The program's folder, as My.Application.Info.DirectoryPath gives it.</summary>
     Friend ReadOnly Folder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c)
 
@@ -81,6 +84,7 @@ Friend Module TestSupport
         MakeDatabase(Beside("ObraTo.mdb"))
         If organisation IsNot Nothing Then Sql("UPDATE Config SET OrganisationName = ?, SetupShown = 1", organisation)
         Answered.Clear()
+        Messages.Clear()
     End Sub
 
     Friend Sub MakeDatabase(file As String)
@@ -158,6 +162,8 @@ Friend Module TestSupport
                                    End If
                                    handled.Add(dialog)
                                    Answered.Add(dialog.Text)
+                                   Dim message = dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                   If message IsNot Nothing Then Messages.Add(message.GetValue(dialog))
                                    Dim answerStep = pending.Dequeue()
                                    If pending.Count = 0 Then timer.Dispose()
                                    dialog.BeginInvoke(New Action(Sub()
