@@ -14,7 +14,7 @@ Public Class RalroliaFtpClient
 
     ''' <summary>
     ''' Stores localFile under remotePath on the host, making its folders first; "\" and "/" both
-    ''' separate folders. Returns True when the server then holds a file of the local file's size.
+    ''' separate folders. Returns True when the server confirms it has stored the whole file.
     ''' A failure to connect, log in or store the file raises.
     ''' </summary>
     Public Function Upload(ByVal localFile As String, ByVal remotePath As String) As Boolean
@@ -36,10 +36,8 @@ Public Class RalroliaFtpClient
         Using stream As IO.Stream = storeRequest.GetRequestStream()
             stream.Write(data, 0, data.Length)
         End Using
-        storeRequest.GetResponse().Close()
-
-        Using size As FtpWebResponse = CType(Request(url, WebRequestMethods.Ftp.GetFileSize).GetResponse(), FtpWebResponse)
-            Return size.ContentLength = data.Length
+        Using stored As FtpWebResponse = CType(storeRequest.GetResponse(), FtpWebResponse)
+            Return stored.StatusCode = FtpStatusCode.ClosingData
         End Using
     End Function
 
