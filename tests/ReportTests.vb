@@ -9,7 +9,6 @@ Public Class ReportTests
     Public Sub DatabaseFailureAppendsAReportAndShowsIt()
         OnUi(Sub()
                  FreshDatabase()
-                 File.Delete(ErrorFile)
                  Sql("DROP TABLE DebitCols")
                  Dim shown As New List(Of String)
                  Dim report = Sub(dialog As Form)

@@ -77,7 +77,7 @@ Friend Module TestSupport
     ''' the program registered, and the organisation set up unless it is Nothing.
     ''' </summary>
     Friend Sub FreshDatabase(Optional organisation As String = "Test Ltd")
-        For Each name In {"ObraTo.cfg", "ObraTo.mdb", "ObraTo-Error.txt", "regfile.txt", "Ralrolia-Updater.new", "Ralrolia-Updater.exe"}
+        For Each name In {"ObraTo.cfg", "ObraTo.mdb", My.Application.Info.AssemblyName & "-Error.txt", "regfile.txt", "Ralrolia-Updater.new", "Ralrolia-Updater.exe"}
             File.Delete(Beside(name))
         Next
         File.WriteAllText(Beside("regfile.txt"), "++user@example.com")
