@@ -42,6 +42,26 @@ Public Class EntryTests
     End Sub
 
     <Fact>
+    Public Sub EnterInGrossAddsTheEntryWithNetAndVatWorkedOut()
+        OnUi(Sub()
+                 FreshDatabase()
+                 Sql("UPDATE Config SET VATRegistered = 1")
+                 Dim paper = AddType(False, "Stationery", 10)
+                 Dim main = StartAccounts()
+                 Answer(Sub(dialog)
+                            Dim entry = CType(dialog, frmEntryMaint)
+                            TypeInto(entry.tbDate, "01/02/2024", entry.tbDescription)
+                            TypeInto(entry.tbDescription, "Paper", entry.tbGross)
+                            entry.tbGross.Text = "12"
+                            entry.tbGross.GetType().GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(entry.tbGross, {New KeyPressEventArgs(Chr(13))})
+                        End Sub,
+                        Press("No"))
+                 main.btnAdd.PerformClick()
+                 Assert.Equal("Paper 2024-02-01 -10/-2/-12 c0 d" & paper, Entries())
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub RefusesAnEntryWithAnInvalidFieldAndMarksIt()
         OnUi(Sub()
                  FreshDatabase()

@@ -88,6 +88,10 @@ Namespace Telerik.WinControls.UI
         End Sub
         Public Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
+        ''' <summary>Validates the form's active control first, by taking the focus, and clicks only when that is not cancelled (Mono's Button and its Form.Validate skip the validation).</summary>
+        Public Shadows Sub PerformClick()
+            If Focus() Then OnClick(EventArgs.Empty)
+        End Sub
     End Class
 
     ''' <summary>A push-like toggle: a check box drawn as a button.</summary>
