@@ -164,12 +164,14 @@ Public Class Accounts
         ' 10000 ms interval.
         Me.tmrUpdateStartup.Stop()
         ' A pending updater file replaces the current one and is then deleted. With no such file
-        ' nothing happens. Copy and delete errors are swallowed, so startup never fails here.
+        ' nothing happens. Copy and delete errors are swallowed, so startup never fails here; a
+        ' failed copy keeps the pending file for the next start.
         If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\Ralrolia-Updater.new") Then
             Try
                 My.Computer.FileSystem.CopyFile(My.Application.Info.DirectoryPath & "\Ralrolia-Updater.new", My.Application.Info.DirectoryPath & "\Ralrolia-Updater.exe", True)
             Catch ex As System.Exception
                 'whatever....
+                Return
             End Try
         Else
             Return

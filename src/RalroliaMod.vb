@@ -150,7 +150,7 @@ Module RalroliaMod
             datareader1 = cmd1.ExecuteReader
             Do While datareader1.Read
                 'we add the text of each owner to the end of the table
-                strValue = Trim(DBValueCheck(datareader1.Item(datareader1.GetOrdinal(pcolumn)).ToString))
+                strValue = Trim(datareader1.Item(datareader1.GetOrdinal(pcolumn)).ToString)
                 If Not coll.Contains(strValue) Then
                     coll.Add(strValue, strValue)
                 End If
@@ -194,10 +194,9 @@ Module RalroliaMod
         End If
 
         If value1.Contains(Chr(191)) Then
-            returnString = Replace(value1, Chr(191), "'")
-        Else
-            returnString = Replace(value1, "'", "''")
+            value1 = Replace(value1, Chr(191), "'")
         End If
+        returnString = Replace(value1, "'", "''")
 
         Return returnString
 
@@ -479,8 +478,11 @@ Module RalroliaMod
 
         If cnn1.State = ConnectionState.Closed Then
 
+            Dim tries As Integer = 1
             While DBOpenOK() = False
-                'not certain how we would escape from this though
+                'gives up after ten tries (about five seconds), leaving the connection closed
+                If tries = 10 Then Exit Function
+                tries = tries + 1
                 System.Threading.Thread.Sleep(500)
             End While
         Else
@@ -515,6 +517,7 @@ Module RalroliaMod
                 m_dbOpenCnt = 0
             Else
                 'already closed - over closed?
+                m_dbOpenCnt = 0
             End If
         Else
             m_dbOpenCnt = m_dbOpenCnt - 1
@@ -688,6 +691,8 @@ Module RalroliaMod
         Try
             cmdC.CommandText = "INSERT INTO " & table & " (" & rows & ") VALUES (" & values & ")"
 
+            cmdC.ExecuteNonQuery()
+            cmdC.CommandText = "SELECT @@IDENTITY"
             DBInsertRecord = CType(cmdC.ExecuteScalar, Integer)
         Catch ex As Exception
             g_Error.DBErrorMsg("Failure to insert using standard DB delete procedure", cmdC.CommandText, ex)
@@ -1032,7 +1037,7 @@ Module RalroliaMod
         For Each lvi As ListViewItem In lv.Items
             Dim itemstr As String = ""
             For idx As Integer = 0 To lvi.SubItems.Count - 1
-                itemstr &= IIf(IsNumeric(lvi.SubItems(idx).Text), lvi.SubItems(idx).Text & ",", x1 & lvi.SubItems(idx).Text & x2)
+                itemstr &= IIf(IsNumeric(lvi.SubItems(idx).Text), lvi.SubItems(idx).Text & ",", x1 & lvi.SubItems(idx).Text.Replace(x1, x1 & x1) & x2)
             Next
             outputSW.WriteLine(itemstr)
         Next

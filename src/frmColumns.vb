@@ -229,8 +229,9 @@ Public Class frmColumns
         ' No is the default button, so pressing Enter does not delete.
         res = MessageBox.Show("Are you sure you want to delete type: " & lvCreditColumns.SelectedItems(0).Text & " ?", "Delete Type?", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
         If res = System.Windows.Forms.DialogResult.No Then Exit Sub
-        ' Sort numbers are not renumbered here, so a gap stays until the next add or move.
+        ' The rest are renumbered, so that the move buttons' shift of 11 passes a neighbour.
         DBDeleteRecords(m_table, m_idname & "=" & lvCreditColumns.SelectedItems(0).Tag)
+        ReorderCreditColumnsSortNos()
         LoadColumns()
     End Sub
     ''' <summary>

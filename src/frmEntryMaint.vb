@@ -390,10 +390,11 @@ Public Class frmEntryMaint
             ssStatus.Text = "Please fix errors on form"
             MessageBox.Show("Invalid information has been entered, please correct", "ObraTo", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Else
+            ' A failed write has shown its error; the window stays open with what was typed.
             If Mode = enumModes.Add Then
-                InsertEntry()
+                If Not InsertEntry() Then Exit Sub
             Else
-                UpdateEntry()
+                If Not UpdateEntry() Then Exit Sub
             End If
 
             If Mode = enumModes.Update Then
@@ -429,7 +430,7 @@ Public Class frmEntryMaint
 
     End Sub
 
-    Private Sub InsertEntry()
+    Private Function InsertEntry() As Boolean
 
         cnn1.Open()
         Dim l_cmd As OleDbCommand
@@ -470,6 +471,7 @@ Public Class frmEntryMaint
             l_cmd.Parameters.AddWithValue("@Description", tbDescription.Text)
 
             l_cmd.ExecuteScalar()
+            InsertEntry = True
 
         Catch ex As Exception
             g_Error.DBErrorMsg("Failure to insert entry", l_cmd.CommandText, ex)
@@ -477,8 +479,8 @@ Public Class frmEntryMaint
             cnn1.Close()
         End Try
 
-    End Sub
-    Private Sub UpdateEntry()
+    End Function
+    Private Function UpdateEntry() As Boolean
 
         cnn1.Open()
         Dim l_cmd As OleDbCommand
@@ -518,6 +520,7 @@ Public Class frmEntryMaint
             l_cmd.Parameters.AddWithValue("@EntryID", EntryID)
 
             l_cmd.ExecuteScalar()
+            UpdateEntry = True
 
         Catch ex As Exception
             g_Error.DBErrorMsg("Failure to update entry", l_cmd.CommandText, ex)
@@ -525,7 +528,7 @@ Public Class frmEntryMaint
             cnn1.Close()
         End Try
 
-    End Sub
+    End Function
     Private Function IsDetailsValid() As Boolean
 
         IsDetailsValid = True

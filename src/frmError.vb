@@ -83,7 +83,7 @@ Public Class frmError
         sb.AppendLine()
         sb.Append(dt.ToLongDateString())
         sb.Append(" - ")
-        sb.Append(dt.ToShortDateString())
+        sb.Append(dt.ToLongTimeString())
         sb.Append(" - ")
         sb.Append("User: ")
         sb.AppendLine(Me.User)
@@ -152,7 +152,7 @@ Public Class frmError
             ' LogMsg writes to the same file with log set, so no second dialog opens here.
             LogMsg("Failure to append email address to end of logfile", ex)
         End Try
-        Dim ftpclient = New RalroliaFtpClient("ftp.errorreports.example", "YOUR_FTP_USER", "YOUR_FTP_PASSWORD")
+        Dim ftpclient = New RalroliaFtpClient("ftp.errorreports.example", My.Settings.ErrorReportFtpUser, My.Settings.ErrorReportFtpPassword)
         Try
             Dim dt = Now
             ' The remote name follows errors/ERR_<softwareid>_yyyyMMdd_HHmmss.txt, so two sends in

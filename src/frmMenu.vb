@@ -29,7 +29,7 @@ Public Class frmMenu
     End Sub
 
     Private Sub btnChangeDatabase_Click(sender As Object, e As EventArgs) Handles btnChangeDatabase.Click
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then OpenFileDialog1.FileName = ""
         ' An empty name means no file was chosen, so the current database stays in use.
         If OpenFileDialog1.FileName = "" Then
             ssStatus.Text = "Database not changed"
@@ -109,6 +109,7 @@ Public Class frmMenu
             Do While dr.Read()
                 str = ""
                 tsProgressBar.Value1 += 1
+                oRec += 1
                 str = FormatForCSV(Trim(dr(dr.GetOrdinal("CFirstName")).ToString)) & ","
                 str = str & FormatForCSV(Trim(dr(dr.GetOrdinal("CLastName")).ToString)) & ","
                 str = str & FormatForCSV(Trim(dr(dr.GetOrdinal("CCompany")).ToString)) & ","
@@ -141,7 +142,7 @@ Public Class frmMenu
         Finally
             DBClose("btnExport_Click")
         End Try
-        ssStatus.Text = tsProgressBar.Maximum.ToString & " records have been exported"
+        ssStatus.Text = oRec.ToString & " records have been exported"
 
         Dim pres = MessageBox.Show("Would you like to open the export file?", "Open file", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If pres = DialogResult.No Then Exit Sub

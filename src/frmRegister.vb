@@ -2,7 +2,7 @@ Imports ObraTo.RalroliaMod
 
 Public Class frmRegister
 
-    Private ftp As New RalroliaFtpClient("ftp.selverix.example", "FTP_USER", "FTP_PASSWORD")
+    Private ftp As New RalroliaFtpClient("ftp.selverix.example", My.Settings.RegisterFtpUser, My.Settings.RegisterFtpPassword)
 
     Private regstring As String = ""
     Public Property isRegistered As Boolean

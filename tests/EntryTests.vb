@@ -137,6 +137,39 @@ Public Class EntryTests
     End Sub
 
     <Fact>
+    Public Sub AFailedAddOrUpdateKeepsTheWindowWithWhatWasTyped()
+        OnUi(Sub()
+                 FreshDatabase()
+                 Dim rent = AddType(False, "Rent", 10)
+                 Dim main = StartAccounts()
+                 Dim failThenSave = Sub(entry As frmEntryMaint, description As String)
+                                        TypeInto(entry.tbDescription, description, entry.tbGross)
+                                        Sql("ALTER TABLE Entries RENAME TO Held")
+                                        entry.btnAddEntry.PerformClick()
+                                        Assert.True(entry.Visible)
+                                        Assert.Equal(description, entry.tbDescription.Text)
+                                        Sql("ALTER TABLE Held RENAME TO Entries")
+                                        entry.btnAddEntry.PerformClick()
+                                    End Sub
+                 Answer(Sub(dialog)
+                            Dim entry = CType(dialog, frmEntryMaint)
+                            TypeInto(entry.tbDate, Today.ToString("dd/MM/yyyy"), entry.tbDescription)
+                            TypeInto(entry.tbGross, "50", entry.tbDescription)
+                            failThenSave(entry, "Rent")
+                        End Sub,
+                        Sub(dialog) dialog.Close(),
+                        Press("No"))
+                 main.btnAdd.PerformClick()
+                 Answer(Sub(dialog) failThenSave(CType(dialog, frmEntryMaint), "Rent for May"),
+                        Sub(dialog) dialog.Close())
+                 main.lvEntries.Items(0).Selected = True
+                 DoubleClick(main.lvEntries)
+                 Assert.Equal({"Failure to insert entry", "Failure to update entry"}, File.ReadAllText(Beside(My.Application.Info.AssemblyName & "-Error.txt")).Split({vbCrLf, vbLf}, StringSplitOptions.None).Where(Function(line) line.StartsWith("Message: ")).Select(Function(line) line.Substring(9)))
+                 Assert.Equal("Rent for May", Sql("SELECT group_concat(Description) FROM Entries"))
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub UpdatesTheEntryOfADoubleClickedOrRightClickedRow()
         OnUi(Sub()
                  FreshDatabase()

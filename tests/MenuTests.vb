@@ -34,6 +34,16 @@ Public Class MenuTests
                  main.btnMenu.PerformClick()
                  Assert.Equal("Renamed Ltd", Sql("SELECT OrganisationName FROM Config"))
                  Assert.Equal({"ObraTo: Menu", "ObraTo", "ObraTo: Menu", "ObraTo", "ObraTo: Menu", "ObraTo"}, Answered)
+
+                 ' An inverted question mark is taken for an apostrophe; every apostrophe is kept.
+                 Answer(Sub(dialog)
+                            CType(dialog, frmMenu).tbOrganisation.Text = "¿Bob's Café?"
+                            dialog.Close()
+                        End Sub,
+                        Press("Yes"))
+                 main.btnMenu.PerformClick()
+                 Assert.Equal("'Bob's Café?", Sql("SELECT OrganisationName FROM Config"))
+                 Assert.Equal(8, Answered.Count)
              End Sub)
     End Sub
 
@@ -204,6 +214,20 @@ Public Class MenuTests
                  Assert.StartsWith("6 entries have been assigned to this type.", Messages(1))
                  Assert.EndsWith("01-Jan-20: Sale 1 - 1.00" & vbNewLine & "02-Jan-20: Sale 2 - 2.00" & vbNewLine & "03-Jan-20: Sale 3 - 3.00" & vbNewLine & "04-Jan-20: Sale 4 - 4.00" & vbNewLine & "05-Jan-20: Sale 5 - 5.00" & vbNewLine, Messages(1))
                  Assert.Equal({"Date", "Description", "Old", "Sales", "Total"}, main.lvEntries.Columns.Cast(Of ColumnHeader).Select(Function(c) c.Text))
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AnInsertedTypeGivesItsIdAndIsListedAsStored()
+        OnUi(Sub()
+                 FreshDatabase()
+                 StartAccounts()
+                 AddType(True, "Sales", 10)
+                 Dim id = DBInsertRecord("CreditCols", "CreditName,SortNo", "'" & DBValueCheck("Bob's Fees") & "',20")
+                 Assert.Equal(CLng(Sql("SELECT CreditColID FROM CreditCols WHERE SortNo = 20")), CLng(id))
+                 Dim combo As New ComboBox
+                 BSLoadCombo(combo, "CreditCols", "CreditName", "", True)
+                 Assert.Equal({"Bob's Fees", "Sales"}, combo.Items.Cast(Of String))
              End Sub)
     End Sub
 

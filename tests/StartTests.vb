@@ -49,6 +49,22 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub ADatabaseThatWillNotOpenReadsAsVersion999WithoutHanging()
+        OnUi(Sub()
+                 FreshDatabase()
+                 StartAccounts()
+                 Dim shipped = cnn1
+                 cnn1 = Activator.CreateInstance(shipped.GetType(), "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Beside("Gone.mdb") & ";User Id=;Password=;")
+                 Dim version = Threading.Tasks.Task.Run(Function() DBGetVersionNo())
+                 Assert.True(version.Wait(TimeSpan.FromSeconds(20)))
+                 Assert.Equal("999", version.Result)
+                 cnn1 = shipped
+                 Assert.Equal("1", DBGetVersionNo())
+                 Assert.Equal(Data.ConnectionState.Closed, cnn1.State)
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub MissingDatabaseIsOnlyReplacedByAVersionOneDatabase()
         OnUi(Sub()
                  FreshDatabase()

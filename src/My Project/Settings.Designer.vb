@@ -54,6 +54,34 @@ Namespace My
                 Me("SortOrder") = value
             End Set
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute()> _
+        Public ReadOnly Property ErrorReportFtpUser() As String
+            Get
+                Return CType(Me("ErrorReportFtpUser"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute()> _
+        Public ReadOnly Property ErrorReportFtpPassword() As String
+            Get
+                Return CType(Me("ErrorReportFtpPassword"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute()> _
+        Public ReadOnly Property RegisterFtpUser() As String
+            Get
+                Return CType(Me("RegisterFtpUser"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute()> _
+        Public ReadOnly Property RegisterFtpPassword() As String
+            Get
+                Return CType(Me("RegisterFtpPassword"), String)
+            End Get
+        End Property
     End Class
 
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _

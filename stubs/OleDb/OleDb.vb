@@ -85,13 +85,14 @@ Namespace Global.System.Data.OleDb
         ''' <summary>
         ''' Turns Jet's #yyyy-MM-dd# literals into the text SQLite stores a date parameter as
         ''' (yyyy-MM-dd HH:mm:ss), so that a date compares with the stored entries as it does in Jet;
-        ''' binds the ? marks in the order the parameters were added.
+        ''' reads Jet's @@IDENTITY as the connection's last inserted row id; binds the ? marks in
+        ''' the order the parameters were added.
         ''' </summary>
         Private Function Prepare() As SqliteCommand
             If Connection Is Nothing OrElse Connection.State <> ConnectionState.Open Then
                 Throw New InvalidOperationException("The connection is not open.")
             End If
-            Dim sql = Regex.Replace(CommandText, "#(\d{4}-\d{2}-\d{2})#", "'$1 00:00:00'")
+            Dim sql = Regex.Replace(CommandText, "#(\d{4}-\d{2}-\d{2})#", "'$1 00:00:00'").Replace("@@IDENTITY", "last_insert_rowid()")
             Dim command As New SqliteCommand(sql, Connection.Sqlite)
             For Each parameter In Parameters
                 command.Parameters.Add(New SqliteParameter With {.Value = If(parameter.Value, DBNull.Value)})
