@@ -140,7 +140,7 @@ Public Class EntryTests
     Public Sub AFailedAddOrUpdateKeepsTheWindowWithWhatWasTyped()
         OnUi(Sub()
                  FreshDatabase()
-                 Dim rent = AddType(False, "Rent", 10)
+                 AddType(False, "Rent", 10)
                  Dim main = StartAccounts()
                  Dim failThenSave = Sub(entry As frmEntryMaint, description As String)
                                         TypeInto(entry.tbDescription, description, entry.tbGross)
@@ -164,7 +164,7 @@ Public Class EntryTests
                         Sub(dialog) dialog.Close())
                  main.lvEntries.Items(0).Selected = True
                  DoubleClick(main.lvEntries)
-                 Assert.Equal({"Failure to insert entry", "Failure to update entry"}, File.ReadAllText(Beside(My.Application.Info.AssemblyName & "-Error.txt")).Split({vbCrLf, vbLf}, StringSplitOptions.None).Where(Function(line) line.StartsWith("Message: ")).Select(Function(line) line.Substring(9)))
+                 Assert.Equal({"Failure to insert entry", "Failure to update entry"}, File.ReadAllText(ErrorFile).Split({vbCrLf, vbLf}, StringSplitOptions.None).Where(Function(line) line.StartsWith("Message: ")).Select(Function(line) line.Substring(9)))
                  Assert.Equal("Rent for May", Sql("SELECT group_concat(Description) FROM Entries"))
              End Sub)
     End Sub

@@ -2,9 +2,6 @@ Imports System.Net.Sockets
 
 ''' <summary>Jobs 22 and 23: the error report, the registration and the FTP client both send with.</summary>
 Public Class ReportTests
-    ''' <summary>The error file beside the exe is named after the program that runs: here, the test runner.</summary>
-    Private Shared ReadOnly ErrorFile As String = Beside(My.Application.Info.AssemblyName & "-Error.txt")
-
     <Fact>
     Public Sub DatabaseFailureAppendsAReportAndShowsIt()
         OnUi(Sub()

@@ -28,6 +28,9 @@ Friend Module TestSupport
         Return Path.Combine(Folder, name)
     End Function
 
+    ''' <summary>The error file beside the exe is named after the program that runs: here, the test runner.</summary>
+    Friend ReadOnly ErrorFile As String = Beside(My.Application.Info.AssemblyName & "-Error.txt")
+
     Private Function StartUiThread() As Thread
         Dim worker As New Thread(Sub()
                                      For Each job In Jobs.GetConsumingEnumerable()
