@@ -15,13 +15,13 @@ Public Class Accounts
     ''' <summary>
     ''' Saves the window position and size for the next start.
     ''' </summary>
-    Private Sub Prospects_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub Accounts_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         My.Settings.FormLocation = Me.Location
         My.Settings.FormSize = Me.Size
         My.Settings.Save()
     End Sub
 
-    Private Sub Prospects_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Accounts_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim frm As New frmRegister("ObraTo")
 
         frm.ShowDialog()

@@ -23,7 +23,7 @@ Partial Class frmColumns
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmColumns))
-        Me.lvCreditColumns = New System.Windows.Forms.ListView()
+        Me.lvColumns = New System.Windows.Forms.ListView()
         Me.ColumnHeader1 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
         Me.btnNewColumn = New Telerik.WinControls.UI.RadButton()
         Me.btnMoveUp = New Telerik.WinControls.UI.RadButton()
@@ -36,23 +36,23 @@ Partial Class frmColumns
         CType(Me, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
-        'lvCreditColumns
+        'lvColumns
         '
-        Me.lvCreditColumns.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.lvColumns.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.lvCreditColumns.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1})
-        Me.lvCreditColumns.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lvCreditColumns.FullRowSelect = True
-        Me.lvCreditColumns.GridLines = True
-        Me.lvCreditColumns.HideSelection = False
-        Me.lvCreditColumns.Location = New System.Drawing.Point(12, 12)
-        Me.lvCreditColumns.MultiSelect = False
-        Me.lvCreditColumns.Name = "lvCreditColumns"
-        Me.lvCreditColumns.Size = New System.Drawing.Size(370, 317)
-        Me.lvCreditColumns.TabIndex = 593
-        Me.lvCreditColumns.UseCompatibleStateImageBehavior = False
-        Me.lvCreditColumns.View = System.Windows.Forms.View.Details
+        Me.lvColumns.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1})
+        Me.lvColumns.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lvColumns.FullRowSelect = True
+        Me.lvColumns.GridLines = True
+        Me.lvColumns.HideSelection = False
+        Me.lvColumns.Location = New System.Drawing.Point(12, 12)
+        Me.lvColumns.MultiSelect = False
+        Me.lvColumns.Name = "lvColumns"
+        Me.lvColumns.Size = New System.Drawing.Size(370, 317)
+        Me.lvColumns.TabIndex = 593
+        Me.lvColumns.UseCompatibleStateImageBehavior = False
+        Me.lvColumns.View = System.Windows.Forms.View.Details
         '
         'ColumnHeader1
         '
@@ -108,7 +108,7 @@ Partial Class frmColumns
         Me.Controls.Add(Me.btnMoveDown)
         Me.Controls.Add(Me.btnMoveUp)
         Me.Controls.Add(Me.btnNewColumn)
-        Me.Controls.Add(Me.lvCreditColumns)
+        Me.Controls.Add(Me.lvColumns)
         Me.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
@@ -126,7 +126,7 @@ Partial Class frmColumns
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents lvCreditColumns As System.Windows.Forms.ListView
+    Friend WithEvents lvColumns As System.Windows.Forms.ListView
     Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
     Friend WithEvents btnNewColumn As Telerik.WinControls.UI.RadButton
     Friend WithEvents btnMoveUp As Telerik.WinControls.UI.RadButton

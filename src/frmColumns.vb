@@ -15,7 +15,7 @@ Public Class frmColumns
     ''' Table and column names are only set here, so IsCreditColumn must be set before the form
     ''' loads. Until then they point at the income table.
     ''' </summary>
-    Private Sub frmCreditColumns_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmColumns_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         btnDelete.Hide()
         If IsCreditColumn Then
             Me.Text = "Maintain Income Types"
@@ -38,7 +38,7 @@ Public Class frmColumns
     ''' <summary>
     ''' Nothing is written unless Success is True after the dialog closes.
     ''' </summary>
-    Private Sub btnNewCreditColumn_Click(sender As Object, e As EventArgs) Handles btnNewColumn.Click
+    Private Sub btnNewColumn_Click(sender As Object, e As EventArgs) Handles btnNewColumn.Click
         Dim frm As New frmColumnsMaint
         Mode = enumModes.Add
         frm.IsCreditColumn = IsCreditColumn
@@ -53,10 +53,10 @@ Public Class frmColumns
             sortno += 1
         End If
         DBInsertRecord(m_table, m_name & ",SortNo", "'" & DBValueCheck(frm.tbColumn.Text) & "'," & sortno.ToString)
-        ReorderCreditColumnsSortNos()
+        ReorderSortNos()
         LoadColumns()
         ' Selects the new row by its name, since its id is not read back.
-        For Each lvi As ListViewItem In lvCreditColumns.Items
+        For Each lvi As ListViewItem In lvColumns.Items
             If lvi.Text = frm.tbColumn.Text Then
                 lvi.Selected = True
                 Exit For
@@ -64,7 +64,7 @@ Public Class frmColumns
         Next
     End Sub
     Private Sub LoadColumns()
-        lvCreditColumns.Items.Clear()
+        lvColumns.Items.Clear()
         cnn1.Open()
         Dim s_Cmd As New OleDb.OleDbCommand
         s_Cmd.Connection = cnn1
@@ -78,7 +78,7 @@ Public Class frmColumns
                 ' move, delete and the entry lookup.
                 lvi.Tag = s_Reader.Item(s_Reader.GetOrdinal(m_idname)).ToString
                 lvi.Text = s_Reader.Item(s_Reader.GetOrdinal(m_name)).ToString
-                lvCreditColumns.Items.Add(lvi)
+                lvColumns.Items.Add(lvi)
             End While
             s_Reader.Close()
         Catch ex As Exception
@@ -88,25 +88,25 @@ Public Class frmColumns
         End Try
     End Sub
 
-    Private Sub lvCreditColumns_DoubleClick(sender As Object, e As EventArgs) Handles lvCreditColumns.DoubleClick
-        If lvCreditColumns.SelectedItems.Count <> 1 Then Exit Sub
+    Private Sub lvColumns_DoubleClick(sender As Object, e As EventArgs) Handles lvColumns.DoubleClick
+        If lvColumns.SelectedItems.Count <> 1 Then Exit Sub
         Dim frm As New frmColumnsMaint
         Mode = enumModes.Update
         frm.IsCreditColumn = IsCreditColumn
-        frm.tbColumn.Text = lvCreditColumns.SelectedItems(0).Text
+        frm.tbColumn.Text = lvColumns.SelectedItems(0).Text
         frm.ShowDialog()
         If Not Success Then Exit Sub
         ' Only the name changes, so the row is renamed in place and not reloaded.
-        DBUpdateRecords(m_table, m_name & "='" & DBValueCheck(frm.tbColumn.Text) & "'", m_idname & "=" & lvCreditColumns.SelectedItems(0).Tag)
-        lvCreditColumns.SelectedItems(0).Text = frm.tbColumn.Text
+        DBUpdateRecords(m_table, m_name & "='" & DBValueCheck(frm.tbColumn.Text) & "'", m_idname & "=" & lvColumns.SelectedItems(0).Tag)
+        lvColumns.SelectedItems(0).Text = frm.tbColumn.Text
     End Sub
 
-    Private Sub lvCreditColumns_Resize(sender As Object, e As EventArgs) Handles lvCreditColumns.Resize
-        ListViewResize(lvCreditColumns, -1)
+    Private Sub lvColumns_Resize(sender As Object, e As EventArgs) Handles lvColumns.Resize
+        ListViewResize(lvColumns, -1)
     End Sub
 
-    Private Sub lvCreditColumns_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lvCreditColumns.SelectedIndexChanged
-        If lvCreditColumns.SelectedItems.Count > 0 Then
+    Private Sub lvColumns_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lvColumns.SelectedIndexChanged
+        If lvColumns.SelectedItems.Count > 0 Then
             btnDelete.Show()
         Else
             btnDelete.Hide()
@@ -117,7 +117,7 @@ Public Class frmColumns
     ''' Rewrites every SortNo in current order as 10, 20, 30 and so on. The move buttons rely on
     ''' this spacing of 10.
     ''' </summary>
-    Private Sub ReorderCreditColumnsSortNos()
+    Private Sub ReorderSortNos()
         cnn1.Open()
         Dim s_Cmd As New OleDb.OleDbCommand
         s_Cmd.Connection = cnn1
@@ -139,26 +139,26 @@ Public Class frmColumns
     End Sub
 
     Private Sub btnMoveUp_Click(sender As Object, e As EventArgs) Handles btnMoveUp.Click
-        If lvCreditColumns.SelectedItems.Count <> 1 Then
+        If lvColumns.SelectedItems.Count <> 1 Then
             MessageBox.Show("You have not selected a type to move", "ObraTo", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
 
-        Dim seltext As String = lvCreditColumns.SelectedItems(0).Text
+        Dim seltext As String = lvColumns.SelectedItems(0).Text
 
         ' Sort numbers are kept 10 apart, so taking 11 puts the item just above its upper
         ' neighbour: 30 becomes 19, between 10 and 20, and is renumbered to 20. The top item goes
         ' to -1 and stays first.
-        Dim sortcol As String = DBGetSingleStringFromSingleRecord(m_table, m_idname & "=" & lvCreditColumns.SelectedItems(0).Tag, "SortNo")
+        Dim sortcol As String = DBGetSingleStringFromSingleRecord(m_table, m_idname & "=" & lvColumns.SelectedItems(0).Tag, "SortNo")
         Dim sortno As Integer = 0
         If IsNumeric(sortcol) Then
             sortno = CInt(sortcol)
             sortno -= 11
         End If
-        DBUpdateRecords(m_table, "Sortno=" & sortno.ToString, m_idname & "=" & lvCreditColumns.SelectedItems(0).Tag)
-        ReorderCreditColumnsSortNos()
+        DBUpdateRecords(m_table, "Sortno=" & sortno.ToString, m_idname & "=" & lvColumns.SelectedItems(0).Tag)
+        ReorderSortNos()
         LoadColumns()
-        For Each lvi As ListViewItem In lvCreditColumns.Items
+        For Each lvi As ListViewItem In lvColumns.Items
             ' Reselects by name, so with duplicate names the first match is picked.
             If lvi.Text = seltext Then   ' set it selected
                 lvi.Selected = True
@@ -169,25 +169,25 @@ Public Class frmColumns
     End Sub
 
     Private Sub btnMoveDown_Click(sender As Object, e As EventArgs) Handles btnMoveDown.Click
-        If lvCreditColumns.SelectedItems.Count <> 1 Then
+        If lvColumns.SelectedItems.Count <> 1 Then
             MessageBox.Show("You have not selected a type to move", "ObraTo", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
 
-        Dim seltext As String = lvCreditColumns.SelectedItems(0).Text
+        Dim seltext As String = lvColumns.SelectedItems(0).Text
 
         ' Adding 11 puts the item just past its lower neighbour: 30 becomes 41, between 40 and 50,
         ' and is renumbered to 40. The bottom item stays last.
-        Dim sortcol As String = DBGetSingleStringFromSingleRecord(m_table, m_idname & "=" & lvCreditColumns.SelectedItems(0).Tag, "SortNo")
+        Dim sortcol As String = DBGetSingleStringFromSingleRecord(m_table, m_idname & "=" & lvColumns.SelectedItems(0).Tag, "SortNo")
         Dim sortno As Integer = 0
         If IsNumeric(sortcol) Then
             sortno = CInt(sortcol)
             sortno += 11
         End If
-        DBUpdateRecords(m_table, "Sortno=" & sortno.ToString, m_idname & "=" & lvCreditColumns.SelectedItems(0).Tag)
-        ReorderCreditColumnsSortNos()
+        DBUpdateRecords(m_table, "Sortno=" & sortno.ToString, m_idname & "=" & lvColumns.SelectedItems(0).Tag)
+        ReorderSortNos()
         LoadColumns()
-        For Each lvi As ListViewItem In lvCreditColumns.Items
+        For Each lvi As ListViewItem In lvColumns.Items
             If lvi.Text = seltext Then   ' set it selected
                 lvi.Selected = True
                 lvi.EnsureVisible()
@@ -197,20 +197,20 @@ Public Class frmColumns
     End Sub
 
     Private Sub frmColumns_Resize(sender As System.Object, e As System.EventArgs) Handles MyBase.Resize
-        ListViewResize(lvCreditColumns, -1)
+        ListViewResize(lvColumns, -1)
     End Sub
 
     Private Sub btnDelete_Click(sender As System.Object, e As System.EventArgs) Handles btnDelete.Click
-        If lvCreditColumns.SelectedItems.Count <> 1 Then Exit Sub
+        If lvColumns.SelectedItems.Count <> 1 Then Exit Sub
         Dim numentries As Integer = 0
         If IsCreditColumn Then
-            numentries = DBCountRecords("Entries", "CreditColID=" & lvCreditColumns.SelectedItems(0).Tag)
+            numentries = DBCountRecords("Entries", "CreditColID=" & lvColumns.SelectedItems(0).Tag)
         Else
-            numentries = DBCountRecords("Entries", "DebitColID=" & lvCreditColumns.SelectedItems(0).Tag)
+            numentries = DBCountRecords("Entries", "DebitColID=" & lvColumns.SelectedItems(0).Tag)
         End If
         Dim entrylist As New ArrayList
         ' The count covers all entries, while the list holds at most the earliest five by date.
-        entrylist = GetFirst5Entries(lvCreditColumns.SelectedItems(0).Tag)
+        entrylist = GetFirst5Entries(lvColumns.SelectedItems(0).Tag)
         Dim strentries = ""
         For Each entry As structEntry In entrylist
             strentries &= entry.entrydate & ": " & entry.description & " - " & entry.gross.ToString("0.00") & vbNewLine
@@ -227,11 +227,11 @@ Public Class frmColumns
             Exit Sub
         End If
         ' No is the default button, so pressing Enter does not delete.
-        res = MessageBox.Show("Are you sure you want to delete type: " & lvCreditColumns.SelectedItems(0).Text & " ?", "Delete Type?", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
+        res = MessageBox.Show("Are you sure you want to delete type: " & lvColumns.SelectedItems(0).Text & " ?", "Delete Type?", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
         If res = System.Windows.Forms.DialogResult.No Then Exit Sub
         ' The rest are renumbered, so that the move buttons' shift of 11 passes a neighbour.
-        DBDeleteRecords(m_table, m_idname & "=" & lvCreditColumns.SelectedItems(0).Tag)
-        ReorderCreditColumnsSortNos()
+        DBDeleteRecords(m_table, m_idname & "=" & lvColumns.SelectedItems(0).Tag)
+        ReorderSortNos()
         LoadColumns()
     End Sub
     ''' <summary>

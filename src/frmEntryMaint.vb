@@ -22,7 +22,7 @@ Public Class frmEntryMaint
         End Set
     End Property
 
-    Private Sub FrmAddEntry_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmEntryMaint_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         lbInvalidDate.Hide()
         lbInvalidColumn.Hide()

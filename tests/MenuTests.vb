@@ -167,8 +167,8 @@ Public Class MenuTests
                  Next
                  Dim main = StartAccounts()
                  Dim types As frmColumns = Nothing
-                 Dim Names = Function() types.lvCreditColumns.Items.Cast(Of ListViewItem).Select(Function(row) row.Text).ToArray()
-                 Dim SelectType = Sub(name As String) types.lvCreditColumns.Items.Cast(Of ListViewItem).First(Function(row) row.Text = name).Selected = True
+                 Dim Names = Function() types.lvColumns.Items.Cast(Of ListViewItem).Select(Function(row) row.Text).ToArray()
+                 Dim SelectType = Sub(name As String) types.lvColumns.Items.Cast(Of ListViewItem).First(Function(row) row.Text = name).Selected = True
                  Answer(Sub(dialog) CType(dialog, frmMenu).btnCredits.PerformClick(),
                         Sub(dialog)
                             types = CType(dialog, frmColumns)
@@ -177,7 +177,7 @@ Public Class MenuTests
                             types.btnNewColumn.PerformClick()
                             Assert.Equal({"Old", "Sales", "Fees"}, Names())
                             SelectType("Fees")
-                            DoubleClick(types.lvCreditColumns)
+                            DoubleClick(types.lvColumns)
                             types.btnMoveUp.PerformClick()
                             Assert.Equal({"Old", "Fees & Charges", "Sales"}, Names())
                             types.btnMoveDown.PerformClick()
