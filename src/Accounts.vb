@@ -239,12 +239,10 @@ Public Class Accounts
     Private Function GetColumnNames(ByVal isCredit As Boolean) As ArrayList
         Dim strTable As String = "CreditCols"
         Dim colName As String = "CreditName"
-        Dim colid As String = "CreditColID"
 
         If isCredit = False Then
             strTable = "DebitCols"
             colName = "DebitName"
-            colid = "DebitColID"
         End If
 
         GetColumnNames = New ArrayList
@@ -253,7 +251,6 @@ Public Class Accounts
         Dim command As New OleDb.OleDbCommand
         command.Connection = cnn1
         command.CommandText = "SELECT * FROM " & strTable & " ORDER BY SortNo ASC"
-        Dim RowCount As Integer = 0
         Dim reader As OleDb.OleDbDataReader
         Try
             reader = command.ExecuteReader
@@ -288,7 +285,6 @@ Public Class Accounts
         command.Connection = cnn1
         command.CommandText = "SELECT " & colid & " FROM " & strTable & " WHERE " & nameField & " = ?"
         command.Parameters.AddWithValue("@Name", If(colname, ""))
-        Dim RowCount As Integer = 0
         Dim reader As OleDb.OleDbDataReader
         Try
             reader = command.ExecuteReader
@@ -435,8 +431,6 @@ Public Class Accounts
 
         command.CommandText = command.CommandText & " ORDER BY EntryDate ASC"
 
-        Dim RowCount As Integer = 0
-
         Dim totaldebit, totalcredit As Decimal
 
         Try
@@ -447,7 +441,6 @@ Public Class Accounts
                 item.Tag = reader.Item(reader.GetOrdinal("EntryID")).ToString
                 item.Text = FormatDate(reader.Item(reader.GetOrdinal("EntryDate")).ToString)
                 item.SubItems.Add(reader.Item(reader.GetOrdinal("Description")).ToString)
-                Dim strItemColname As String = "c"
                 Dim gross As Decimal
                 gross = reader.Item(reader.GetOrdinal("Gross"))
 
@@ -511,7 +504,7 @@ Public Class Accounts
     End Sub
 
     Private Function CalcCarriedForward(ByVal startdate As Date) As Decimal
-        Return CDbl(DBSumField("Entries", "Gross", "EntryDate < " & FormatDateForSQL(startdate.ToString)))
+        Return DBSumField("Entries", "Gross", "EntryDate < " & FormatDateForSQL(startdate.ToString))
     End Function
 
 
@@ -587,10 +580,8 @@ Public Class Accounts
 
         'this variable will contain the total of each row and column
 
-        If Not m_showall Then rowSum = CDbl(DBSumField("Entries", "Gross", "EntryDate<" & FormatDateForSQL(m_startdate.ToString)))
+        If Not m_showall Then rowSum = DBSumField("Entries", "Gross", "EntryDate<" & FormatDateForSQL(m_startdate.ToString))
 
-
-        Dim RowCount As Integer = 0
 
         Try
             Dim reader As OleDb.OleDbDataReader
@@ -832,14 +823,6 @@ Public Class Accounts
 
 
     Private Sub LoadEntriesSummaryColumns(ByVal isCredit As Boolean, ByVal startdate As Date)
-        Dim strDeltaColName = "DebitColID"
-        Dim delta As Decimal = -1
-
-        If isCredit Then
-            strDeltaColName = "CreditColID"
-            delta = 1
-        End If
-
         Dim strTable As String = "CreditCols"
         Dim title As String = "CreditName"
         Dim colIDtitle As String = "CreditColID"
@@ -868,7 +851,6 @@ Public Class Accounts
         Dim command As New OleDb.OleDbCommand
         command.Connection = cnn1
         command.CommandText = "SELECT * FROM " & strTable & " ORDER BY SortNo ASC"
-        Dim RowCount As Integer = 0
         Dim reader As OleDb.OleDbDataReader
 
         Dim mth As Date

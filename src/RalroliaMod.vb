@@ -1104,7 +1104,6 @@ Module RalroliaMod
         cmdC.CommandText = "SELECT * FROM Version WHERE VID = 1"
 
         Dim datareader1 As OleDb.OleDbDataReader
-        Dim i As Integer = 0
 
         Try
 

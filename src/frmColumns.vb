@@ -69,7 +69,6 @@ Public Class frmColumns
         Dim s_Cmd As New OleDb.OleDbCommand
         s_Cmd.Connection = cnn1
         s_Cmd.CommandText = "SELECT * FROM " & m_table & " ORDER BY SortNo ASC"
-        Dim ct As Integer = 0
         Try
             Dim s_Reader As OleDb.OleDbDataReader = s_Cmd.ExecuteReader()
             While s_Reader.Read
@@ -259,7 +258,6 @@ Public Class frmColumns
         Dim s_Cmd As New OleDb.OleDbCommand
         s_Cmd.Connection = cnn1
         s_Cmd.CommandText = "SELECT * FROM Entries WHERE " & fld & "=" & id & " ORDER BY EntryDate ASC"
-        Dim ct2 As Integer = 0
         Try
             Dim s_Reader As OleDb.OleDbDataReader = s_Cmd.ExecuteReader()
             While s_Reader.Read

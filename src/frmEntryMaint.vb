@@ -84,7 +84,6 @@ Public Class frmEntryMaint
     Private Sub LoadEntry()
 
         Dim l_cmd As OleDbCommand
-        Dim Count As Integer = 0
 
         cnn1.Open()
         l_cmd = New OleDbCommand
@@ -153,7 +152,6 @@ Public Class frmEntryMaint
 
 
         Dim l_cmd As OleDbCommand
-        Dim Count As Integer = 0
         Dim l_sql As String = ""
         Dim l_colid As String = ""
         Dim l_colname As String = ""
@@ -279,7 +277,7 @@ Public Class frmEntryMaint
 
     End Sub
     Private Sub llCalcGross_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llCalcGross.LinkClicked
-        Dim l_gross, l_net, l_vat As Decimal
+        Dim l_gross, l_vat As Decimal
 
         If IsNumeric(tbNet.Text) Then
             'Calculate Gross Value
@@ -303,7 +301,7 @@ Public Class frmEntryMaint
         End If
     End Sub
     Private Sub tbGross_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tbGross.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             If IsNumeric(tbGross.Text) Then
                 e.Handled = True
                 btnAddEntry.PerformClick()
@@ -432,6 +430,8 @@ Public Class frmEntryMaint
 
     Private Function InsertEntry() As Boolean
 
+        InsertEntry = False
+
         cnn1.Open()
         Dim l_cmd As OleDbCommand
         l_cmd = New OleDbCommand
@@ -481,6 +481,8 @@ Public Class frmEntryMaint
 
     End Function
     Private Function UpdateEntry() As Boolean
+
+        UpdateEntry = False
 
         cnn1.Open()
         Dim l_cmd As OleDbCommand

@@ -4,7 +4,6 @@ Public Class frmRegister
 
     Private ftp As New RalroliaFtpClient("ftp.selverix.example", My.Settings.RegisterFtpUser, My.Settings.RegisterFtpPassword)
 
-    Private regstring As String = ""
     Public Property isRegistered As Boolean
     Public Property RegFileExists As Boolean
     Public Property SoftwareName As String
@@ -59,7 +58,6 @@ Public Class frmRegister
 
     Private Sub frmRegister_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ssStatus.Text = "Please register " & SoftwareName
-        regstring = My.Application.Info.DirectoryPath + "\regfile.txt"
         ' The designer opens the form minimized. It is shown, centred, only when no reg file
         ' exists yet.
         RegFileExists = My.Computer.FileSystem.FileExists(regfile)
