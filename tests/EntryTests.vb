@@ -1,4 +1,4 @@
-''' <summary>Jobs 11 to 13: adding, updating and deleting entries through the entry window.</summary>
+''' <summary>Adding, updating and deleting entries through the entry window.</summary>
 Public Class EntryTests
     Private Shared Function Entries() As Object
         Return Sql("SELECT group_concat(Description || ' ' || strftime('%Y-%m-%d', EntryDate) || ' ' || Net || '/' || VAT || '/' || Gross || ' c' || CreditColID || ' d' || DebitColID, '; ') FROM (SELECT * FROM Entries ORDER BY EntryID)")

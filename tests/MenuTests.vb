@@ -1,4 +1,4 @@
-''' <summary>Jobs 14 to 21: the menu and the windows it opens.</summary>
+''' <summary>The menu and the windows it opens.</summary>
 Public Class MenuTests
     Private Shared Function NewFolder(name As String) As String
         Dim folder = Path.Combine(Path.GetTempPath(), name)

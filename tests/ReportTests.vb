@@ -1,6 +1,6 @@
 Imports System.Net.Sockets
 
-''' <summary>Jobs 22 and 23: the error report, the registration and the FTP client both send with.</summary>
+''' <summary>The error report, the registration and the FTP client both send with.</summary>
 Public Class ReportTests
     <Fact>
     Public Sub DatabaseFailureAppendsAReportAndShowsIt()

@@ -1,4 +1,4 @@
-''' <summary>Jobs 1 to 4: the start, a missing database, the updater swap, the window position.</summary>
+''' <summary>The start, a missing database, the updater swap, the window position.</summary>
 Public Class StartTests
     Private Shared ReadOnly ThisMonth As String = New Date(Today.Year, Today.Month, 1).ToString("dd-MMM-yy") & " To " & New Date(Today.Year, Today.Month, Date.DaysInMonth(Today.Year, Today.Month)).ToString("dd-MMM-yy")
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 5 to 10: the views of the main window over entries of two income and two expense types
+''' The views of the main window over entries of two income and two expense types
 ''' in several months, one of them on the last day of a month.
 ''' </summary>
 Public Class ViewTests
